@@ -137,7 +137,7 @@ Partial Class startup
         '
         'startIDE
         '
-        Me.startIDE.Interval = 5
+        Me.startIDE.Interval = 200
         '
         'startup
         '
