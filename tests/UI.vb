@@ -1,6 +1,8 @@
 Imports System.Reflection
 Imports System.Threading
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' Runs the program's forms on one UI thread, as the program does, and answers their modal
 ' dialogs the way a user would: each dialog that opens takes the next queued answer.
 Friend Module UI
@@ -53,6 +55,11 @@ Friend Module UI
             If Now > deadline Then Throw New TimeoutException("Timed out; said: " & String.Join(" | ", Said))
             Thread.Sleep(50)
         End While
+    End Sub
+
+    ' Types as the user does, into the focused control of the active window.
+    Public Sub Type(ByVal keys As String, Optional ByVal command As String = "type --delay 30")
+        Process.Start("xdotool", command & " -- """ & keys & """").WaitForExit()
     End Sub
 
     Public Sub Answer(ByVal result As DialogResult)
