@@ -60,8 +60,9 @@ Public Class Form1
             startup.Close()
         ElseIf closeReason = 3 Then
             If fileSavedPrompt() = 1 Then
-                Dim f As New Form1
-                f.Show()
+                ' Once this editor is gone, Form1 (the default instance that preferences and
+                ' findAndReplace edit) is the fresh one.
+                startup.BeginInvoke(New MethodInvoker(Sub() My.Forms.Form1.Show()))
             Else
                 e.Cancel = True
             End If
@@ -693,6 +694,32 @@ Public Class Form1
     End Sub
 
     Private Sub tsSerialMonitor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsSerialMonitor.Click
+        If My.Settings.COMport = "COM0" Then
+            MsgBox("Please plug in TorneRex and select a port in Tools -> Serial Port")
+            Exit Sub
+        End If
+        If Not SerialPort1.IsOpen Then
+            Try
+                SerialPort1.PortName = My.Settings.COMport
+                SerialPort1.Open()
+                showStatus(My.Settings.COMport & " connected")
+            Catch
+                showStatus(My.Settings.COMport & " failed to connect")
+                Exit Sub
+            End Try
+        End If
+        serialMonitor.Start()
+    End Sub
+
+    ' Mono never raises SerialPort1.DataReceived, so the monitor polls the port.
+    Friend WithEvents serialMonitor As New System.Windows.Forms.Timer With {.Interval = 100}
+
+    Private Sub serialMonitor_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles serialMonitor.Tick
+        If Not SerialPort1.IsOpen Then
+            serialMonitor.Stop()
+        ElseIf SerialPort1.BytesToRead > 0 Then
+            txtConsoleOut.AppendText(SerialPort1.ReadExisting())
+        End If
     End Sub
 
     Private Sub tbtnSerialMonitor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbtnSerialMonitor.Click

@@ -129,6 +129,7 @@ Friend Module UI
     End Sub
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        seen.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Modal OrElse Not f.Visible OrElse Not seen.Add(f) Then Continue For
             If f.GetType().Name = "MessageBoxForm" Then Said.Add(CStr(Field(f, "msgbox_text")))

@@ -75,7 +75,10 @@ Namespace FastColoredTextBoxNS
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             If styling Then Exit Sub
+            ' The whole text counts as changed: its lines lose their styles and folding markers.
             styles = New Style(Text.Length - 1) {}
+            foldStarts.Clear()
+            foldEnds.Clear()
             RaiseEvent TextChanged(Me, New TextChangedEventArgs(Range))
             ApplyStyles()
             MyBase.OnTextChanged(e)
