@@ -41,4 +41,43 @@ Public Class DialogTests
                 Assert.Equal(editor.Width - 16, editor.FastColoredTextBox1.Width)
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub ReplaceAllChangesEveryMatchInTheShownEditorAndNeedsSomethingToFind()
+        Dim sketch As String = Path.GetFullPath("replace.gplm")
+        File.WriteAllText(sketch, "int a; int b;")
+        Dim editor As Form1 = StartEditor()
+        AnswerFile(sketch)
+        Run(Sub() editor.tsOpen.PerformClick())
+        WaitFor(Function() UI.Editor IsNot Nothing AndAlso UI.Editor IsNot editor)
+        editor = UI.Editor
+        Dim unchanged As String = Nothing
+        Answers.Enqueue(Sub(f)
+                            Dim r As findAndReplace = f
+                            r.txtReplace.Text = "long"
+                            r.btnReplaceAll.PerformClick()
+                            unchanged = editor.FastColoredTextBox1.Text & Field(editor, "fileSaved")
+                            r.txtFind.Text = "int"
+                            r.btnReplaceAll.PerformClick()
+                        End Sub)
+        Answer(DialogResult.OK)
+        Run(Sub() editor.ReplaceToolStripMenuItem.PerformClick())
+        Assert.Equal({"Please enter the text to find."}, Said)
+        Assert.Equal("int a; int b;True", unchanged)
+        Assert.Equal("long a; long b;", Read(Function() editor.FastColoredTextBox1.Text))
+        Assert.False(Read(Function() Field(editor, "fileSaved")))
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheBuildAndOKClosesIt()
+        Dim editor As Form1 = StartEditor()
+        Dim version As String = Nothing
+        Answers.Enqueue(Sub(f)
+                            version = CType(f, about).lblVersion.Text
+                            CType(f, about).btnOK.PerformClick()
+                        End Sub)
+        Run(Sub() editor.tsAboutTorneRex.PerformClick())
+        Assert.Equal("Version 1.0  (build " & Forms.about.build & ")", version)
+        Assert.False(Read(Function() Forms.about.Visible))
+    End Sub
 End Class
