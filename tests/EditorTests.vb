@@ -35,4 +35,85 @@ Public Class EditorTests
                 Assert.Equal(Color.Blue.ToArgb(), ColorAt(box, 27).ToArgb())
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub SuggestionsDropDownWhileTypingAndEnterTakesOneUnlessTurnedOff()
+        Dim editor As Form1 = StartEditor()
+        Run(Sub()
+                editor.FastColoredTextBox1.Text = ""
+                editor.Activate()
+                editor.FastColoredTextBox1.Focus()
+            End Sub)
+        Type("digi")
+        WaitFor(Function() editor.AutocompleteMenu1.Visible)
+        Type("Return", "key")
+        WaitFor(Function() editor.FastColoredTextBox1.Text = "digitalRead")
+        Run(Sub() editor.AutocompleteMenu1.Enabled = False)
+        Type(" digi")
+        Threading.Thread.Sleep(500)
+        Assert.False(Read(Function() editor.AutocompleteMenu1.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub FoldingMarkersFollowTheBracesOfTheText()
+        Dim editor As Form1 = StartEditor()
+        Run(Sub()
+                editor.FastColoredTextBox1.Text = "void loop() {" & vbLf & "  x();" & vbLf & "}"
+                Assert.Equal({0}, Field(editor.FastColoredTextBox1, "foldStarts"))
+                Assert.Equal({2}, Field(editor.FastColoredTextBox1, "foldEnds"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditMenuUndoesRedoesCutsPastesAndWrapsWords()
+        Dim editor As Form1 = StartEditor()
+        Run(Sub()
+                editor.FastColoredTextBox1.Text = ""
+                editor.Activate()
+                editor.FastColoredTextBox1.Focus()
+            End Sub)
+        Type("int a;")
+        WaitFor(Function() editor.FastColoredTextBox1.Text = "int a;")
+        Run(Sub()
+                Dim box As RichTextBox = editor.FastColoredTextBox1
+                editor.tsUndo.PerformClick()
+                Assert.NotEqual("int a;", box.Text)
+                editor.tbtnRedo.PerformClick()
+                Assert.Equal("int a;", box.Text)
+                editor.tsSelectAll.PerformClick()
+                editor.tsCut.PerformClick()
+                Assert.Equal("", box.Text)
+                editor.tbtnPaste.PerformClick()
+                editor.tsPaste.PerformClick()
+                Assert.Equal("int a;int a;", box.Text)
+                editor.tsWordWrap.PerformClick()
+                Assert.True(box.WordWrap And Settings.wordWrap)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FindSelectsTheNextMatchWrappingRoundAndSaysWhenThereIsNone()
+        Dim editor As Form1 = StartEditor()
+        Run(Sub()
+                editor.FastColoredTextBox1.Text = "led; led;"
+                editor.FastColoredTextBox1.Select(5, 0)
+                editor.Activate()
+                editor.tsFind.PerformClick()
+            End Sub)
+        WaitFor(Function() Application.OpenForms.Cast(Of Form)().Any(Function(f) f.Text = "Find"))
+        Dim find As Form = Read(Function() Application.OpenForms.Cast(Of Form)().First(Function(f) f.Text = "Find"))
+        For Each start As Integer In {5, 0}
+            Run(Sub()
+                    find.Controls("findText").Text = "LED"
+                    CType(find.Controls("findNext"), Button).PerformClick()
+                    Assert.Equal({start, 3}, {editor.FastColoredTextBox1.SelectionStart, editor.FastColoredTextBox1.SelectionLength})
+                End Sub)
+        Next
+        Answer(DialogResult.OK)
+        Run(Sub()
+                find.Controls("findText").Text = "pin"
+                CType(find.Controls("findNext"), Button).PerformClick()
+            End Sub)
+        Assert.Equal({"""pin"" was not found."}, Said)
+    End Sub
 End Class

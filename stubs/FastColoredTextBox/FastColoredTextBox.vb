@@ -122,6 +122,11 @@ Namespace FastColoredTextBoxNS
             MyBase.SelectionColor = color
         End Sub
 
+        ' Plain text, as a code editor pastes (Mono's rich paste leaves the caret a character short).
+        Public Shadows Sub Paste()
+            SelectedText = Clipboard.GetText()
+        End Sub
+
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
             MyBase.OnKeyPress(e)
             Dim i As Integer = Array.IndexOf(AutoCompleteBracketsList, e.KeyChar)
