@@ -37,7 +37,7 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub SuggestionsDropDownWhileTypingAndEnterTakesOneUnlessTurnedOff()
+    Public Sub SuggestionsDropDownWhileTypingAndADotTakesOneUnlessTurnedOff()
         Dim editor As Form1 = StartEditor()
         Run(Sub()
                 editor.FastColoredTextBox1.Text = ""
@@ -46,8 +46,8 @@ Public Class EditorTests
             End Sub)
         Type("digi")
         WaitFor(Function() editor.AutocompleteMenu1.Visible)
-        Type("Return", "key")
-        WaitFor(Function() editor.FastColoredTextBox1.Text = "digitalRead")
+        Type(".")
+        WaitFor(Function() editor.FastColoredTextBox1.Text = "digitalRead.")
         Run(Sub() editor.AutocompleteMenu1.Enabled = False)
         Type(" digi")
         Threading.Thread.Sleep(500)

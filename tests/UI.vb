@@ -58,8 +58,8 @@ Friend Module UI
     End Sub
 
     ' Types as the user does, into the focused control of the active window.
-    Public Sub Type(ByVal keys As String, Optional ByVal command As String = "type --delay 30")
-        Process.Start("xdotool", command & " -- """ & keys & """").WaitForExit()
+    Public Sub Type(ByVal keys As String)
+        Process.Start("xdotool", "type --delay 30 -- """ & keys & """").WaitForExit()
     End Sub
 
     Public Sub Answer(ByVal result As DialogResult)
