@@ -116,4 +116,27 @@ Public Class EditorTests
             End Sub)
         Assert.Equal({"""pin"" was not found."}, Said)
     End Sub
+
+    <Fact>
+    Public Sub PrintPutsTheTextOnAsManyPagesAsItNeedsEachWithTheHeader()
+        Dim editor As Form1 = StartEditor()
+        Dim preview As New Printing.PreviewPrintController
+        Answers.Enqueue(Sub(f)
+                            Dim dialog As PrintDialog = Field(f, "owner")
+                            dialog.Document.PrintController = preview
+                            f.DialogResult = DialogResult.OK
+                        End Sub)
+        Run(Sub()
+                editor.FastColoredTextBox1.Text = String.Join(vbLf, Enumerable.Range(1, 120).Select(Function(i) "// line " & i))
+                editor.tsPrint.PerformClick()
+            End Sub)
+        ' Each page: the header on the top margin (row 100), a blank line, then the text.
+        Dim pages = preview.GetPreviewPageInfo()
+        Assert.Equal(2, pages.Length)
+        For Each page In pages
+            Dim image As New Bitmap(page.Image)
+            Dim ink = Function(rows As IEnumerable(Of Integer)) rows.Any(Function(y) Enumerable.Range(0, image.Width).Any(Function(x) image.GetPixel(x, y).GetBrightness() < 0.5))
+            Assert.Equal({True, False, True}, {ink(Enumerable.Range(100, 12)), ink(Enumerable.Range(114, 16)), ink(Enumerable.Range(130, 12))})
+        Next
+    End Sub
 End Class
