@@ -13,7 +13,7 @@ Public Class ToolsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        board.Kill()
+        Process.Start("kill", board.Id.ToString()).WaitForExit()
         board.WaitForExit()
         Reset()
     End Sub
