@@ -662,7 +662,8 @@ Public Class Form1
     End Sub
 
     Private Sub tsDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsDelete.Click
-        SendKeys.Send("{DEL}")
+        If FastColoredTextBox1.SelectionLength = 0 Then FastColoredTextBox1.SelectionLength = 1
+        FastColoredTextBox1.SelectedText = ""
     End Sub
 
     Private Sub tsSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsSelectAll.Click
