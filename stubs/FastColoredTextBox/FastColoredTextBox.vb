@@ -13,6 +13,13 @@ Namespace FastColoredTextBoxNS
         Friend foldEnds As New HashSet(Of Integer)
         Private styling As Boolean
         Private findBox As Form
+        ' Its own undo history (Mono's RichTextBox keeps a wrong record after multi-line edits): the
+        ' text and caret before each change, the changes undone since, and the text and caret now.
+        Private ReadOnly undoStates As New Stack(Of KeyValuePair(Of String, Integer))
+        Private ReadOnly redoStates As New Stack(Of KeyValuePair(Of String, Integer))
+        Private lastText As String = ""
+        Private lastCaret As Integer
+        Private restoring As Boolean
 
         Public Shadows Event TextChanged As EventHandler(Of TextChangedEventArgs)
 
@@ -39,6 +46,37 @@ Namespace FastColoredTextBoxNS
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+
+        ' Text set from code starts the undo history afresh.
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = value
+                undoStates.Clear()
+                redoStates.Clear()
+            End Set
+        End Property
+
+        Public Shadows Sub Undo()
+            If undoStates.Count = 0 Then Exit Sub
+            redoStates.Push(New KeyValuePair(Of String, Integer)(Text, SelectionStart))
+            Restore(undoStates.Pop())
+        End Sub
+
+        Public Shadows Sub Redo()
+            If redoStates.Count = 0 Then Exit Sub
+            undoStates.Push(New KeyValuePair(Of String, Integer)(Text, SelectionStart))
+            Restore(redoStates.Pop())
+        End Sub
+
+        Private Sub Restore(ByVal state As KeyValuePair(Of String, Integer))
+            restoring = True
+            MyBase.Text = state.Key
+            restoring = False
+            MyBase.Select(state.Value, 0)
         End Sub
 
         Public ReadOnly Property Range As Range
@@ -75,6 +113,12 @@ Namespace FastColoredTextBoxNS
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             If styling Then Exit Sub
+            If Not restoring And Text <> lastText Then
+                undoStates.Push(New KeyValuePair(Of String, Integer)(lastText, lastCaret))
+                redoStates.Clear()
+            End If
+            lastText = Text
+            lastCaret = SelectionStart
             ' The whole text counts as changed: its lines lose their styles and folding markers.
             styles = New Style(Text.Length - 1) {}
             foldStarts.Clear()
@@ -90,7 +134,9 @@ Namespace FastColoredTextBoxNS
         End Sub
 
         Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
-            If Not styling Then MyBase.OnSelectionChanged(e)
+            If styling Then Exit Sub
+            If Text = lastText Then lastCaret = SelectionStart
+            MyBase.OnSelectionChanged(e)
         End Sub
 
         ' Colours the text by its styles, keeping the user's selection where it was.
@@ -130,15 +176,27 @@ Namespace FastColoredTextBoxNS
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
             MyBase.OnKeyPress(e)
             Dim i As Integer = Array.IndexOf(AutoCompleteBracketsList, e.KeyChar)
-            If e.Handled Or Not AutoCompleteBrackets Or i < 0 Or i Mod 2 = 1 Then Exit Sub
-            e.Handled = True
-            SelectedText = e.KeyChar & AutoCompleteBracketsList(i + 1)
-            SelectionStart -= 1
+            If e.Handled Or Not AutoCompleteBrackets Or i < 0 Then Exit Sub
+            ' A closing character (a quote is both) steps over the same one after the caret.
+            If Array.LastIndexOf(AutoCompleteBracketsList, e.KeyChar) Mod 2 = 1 AndAlso SelectionStart < TextLength AndAlso Text(SelectionStart) = e.KeyChar Then
+                e.Handled = True
+                SelectionStart += 1
+            ElseIf i Mod 2 = 0 Then
+                e.Handled = True
+                SelectedText = e.KeyChar & AutoCompleteBracketsList(i + 1)
+                SelectionStart -= 1
+            End If
         End Sub
 
         Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
             If keyData = (Keys.Control Or Keys.F) Then
                 ShowFindBox()
+                Return True
+            ElseIf keyData = (Keys.Control Or Keys.Z) Then
+                Undo()
+                Return True
+            ElseIf keyData = (Keys.Control Or Keys.Y) Then
+                Redo()
                 Return True
             End If
             Return MyBase.ProcessCmdKey(msg, keyData)
