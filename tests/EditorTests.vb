@@ -33,7 +33,12 @@ Public Class EditorTests
                 Assert.Equal(Color.DarkOrange.ToArgb(), ColorAt(box, 17).ToArgb())
                 Assert.True(box.SelectionFont.Bold)
                 Assert.Equal(Color.Blue.ToArgb(), ColorAt(box, 27).ToArgb())
+                box.Select(29, 0)
             End Sub)
+        ' Closing brackets and quotes step over the ones closed already.
+        Type(") {" & vbCr & "Serial.print(\""hi\"");" & vbCr & "}")
+        WaitFor(Function() editor.FastColoredTextBox1.Text.EndsWith(";" & vbLf & "}"))
+        Assert.Equal("// note int" & vbLf & "void blink" & vbLf & "x = 1() {" & vbLf & "Serial.print(""hi"");" & vbLf & "}", Read(Function() editor.FastColoredTextBox1.Text))
     End Sub
 
     <Fact>
@@ -77,15 +82,32 @@ Public Class EditorTests
         Run(Sub()
                 Dim box As RichTextBox = editor.FastColoredTextBox1
                 editor.tsUndo.PerformClick()
-                Assert.NotEqual("int a;", box.Text)
+                Assert.Equal("int a", box.Text)
                 editor.tbtnRedo.PerformClick()
                 Assert.Equal("int a;", box.Text)
-                editor.tsSelectAll.PerformClick()
+                Dim before As String = "alpha beta gamma" & vbLf & "second"
+                box.Text = before
+                box.Select(0, 17)
                 editor.tsCut.PerformClick()
-                Assert.Equal("", box.Text)
+                Assert.Equal("second", box.Text)
+                editor.tsUndo.PerformClick()
+                Assert.Equal(before, box.Text)
                 editor.tbtnPaste.PerformClick()
-                editor.tsPaste.PerformClick()
-                Assert.Equal("int a;int a;", box.Text)
+                Assert.Equal("alpha beta gamma" & vbLf & before, box.Text)
+                editor.tbtnUndo.PerformClick()
+                Assert.Equal(before, box.Text)
+                editor.tsRedo.PerformClick()
+                Assert.Equal("alpha beta gamma" & vbLf & before, box.Text)
+                box.Text = "alpha beta gamma"
+                box.Select(6, 5)
+                editor.tsDelete.PerformClick()
+                Assert.Equal("alpha gamma", box.Text)
+                box.Select(6, 0)
+                editor.tsDelete.PerformClick()
+                Assert.Equal("alpha amma", box.Text)
+                editor.tsSelectAll.PerformClick()
+                editor.tsDelete.PerformClick()
+                Assert.Equal("", box.Text)
                 editor.tsWordWrap.PerformClick()
                 Assert.True(box.WordWrap And Settings.wordWrap)
             End Sub)
