@@ -61,18 +61,18 @@ Namespace FastColoredTextBoxNS
         End Property
 
         Public Shadows Sub Undo()
-            If undoStates.Count = 0 Then Exit Sub
-            redoStates.Push(New KeyValuePair(Of String, Integer)(Text, SelectionStart))
-            Restore(undoStates.Pop())
+            StepBack(undoStates, redoStates)
         End Sub
 
         Public Shadows Sub Redo()
-            If redoStates.Count = 0 Then Exit Sub
-            undoStates.Push(New KeyValuePair(Of String, Integer)(Text, SelectionStart))
-            Restore(redoStates.Pop())
+            StepBack(redoStates, undoStates)
         End Sub
 
-        Private Sub Restore(ByVal state As KeyValuePair(Of String, Integer))
+        ' Puts back the newest state of one stack, keeping the text and caret now on the other.
+        Private Sub StepBack(ByVal source As Stack(Of KeyValuePair(Of String, Integer)), ByVal keep As Stack(Of KeyValuePair(Of String, Integer)))
+            If source.Count = 0 Then Exit Sub
+            keep.Push(New KeyValuePair(Of String, Integer)(Text, SelectionStart))
+            Dim state As KeyValuePair(Of String, Integer) = source.Pop()
             restoring = True
             MyBase.Text = state.Key
             restoring = False
