@@ -729,7 +729,7 @@ Public Class Form1
 
     Private Sub startCompile_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles startCompile.Tick
         startCompile.Stop()
-        psi = New ProcessStartInfo("arduino/avr_compile.exe", "--board TorneRex:avr:gp8 --port " & Chr(34) & My.Settings.COMport.Replace(Chr(34), "") & Chr(34) & " --verbose --upload tornerex/tornerex.ino")
+        psi = New ProcessStartInfo(Application.StartupPath & "/arduino/avr_compile.exe", "--board TorneRex:avr:gp8 --port " & Chr(34) & My.Settings.COMport.Replace(Chr(34), "") & Chr(34) & " --verbose --upload tornerex/tornerex.ino")
         Dim oem As Encoding = Encoding.GetEncoding(CultureInfo.CurrentUICulture.TextInfo.OEMCodePage)
         With psi
             .UseShellExecute = False

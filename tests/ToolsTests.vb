@@ -15,6 +15,7 @@ Public Class ToolsTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Process.Start("kill", board.Id.ToString()).WaitForExit()
         board.WaitForExit()
+        Environment.CurrentDirectory = Application.StartupPath
         Reset()
     End Sub
 
@@ -53,8 +54,11 @@ Public Class ToolsTests
     Public Sub UploadBuildsTheSketchAndSendsItsHexToTheBoard()
         Dim editor As Form1 = StartEditor()
         ChoosePort(editor)
+        ' Started from another folder, as an opened .gplm file may start it.
+        Environment.CurrentDirectory = Path.GetTempPath()
         Run(Sub() editor.UploadToTorneRexToolStripMenuItem.PerformClick())
         WaitFor(Function() editor.ToolStripStatusLabel4.Text = "Status: Ready", 120)
+        Environment.CurrentDirectory = Application.StartupPath
         Run(Sub()
                 Assert.Equal(100, editor.tsProgressBar.Value)
                 Assert.False(File.Exists("arduino/tornerex/tornerex.ino"))
