@@ -346,6 +346,9 @@ Public Class Form1
                 showStatus(My.Settings.COMport & " failed to disconnect")
             End Try
         Else
+            If SerialPort1.IsOpen Then
+                SerialPort1.Close()
+            End If
             SerialPort1.PortName = CType(sender, ToolStripMenuItem).Name
             My.Settings.COMport = CType(sender, ToolStripMenuItem).Name
             My.Settings.Save()
