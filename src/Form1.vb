@@ -55,6 +55,7 @@ Public Class Form1
                 startup.Show()
             Else
                 e.Cancel = True
+                closeReason = 0
             End If
         ElseIf closeReason = 2 Then
             startup.Close()
@@ -65,6 +66,8 @@ Public Class Form1
                 startup.BeginInvoke(New MethodInvoker(Sub() My.Forms.Form1.Show()))
             Else
                 e.Cancel = True
+                closeReason = 0
+                My.Settings.openFile = ""
             End If
         End If
     End Sub
@@ -80,7 +83,7 @@ Public Class Form1
         Dim response As Integer = MsgBox("Do you want to save changes to " & selFilename & "?", vbYesNoCancel)
         If response = vbYes Then
             saveFile()
-            fileSaved = True
+            If Not fileSaved Then Return 0
             Return 1
         ElseIf response = vbNo Then
             fileSaved = True
