@@ -1,6 +1,6 @@
 Public Class preferences
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        FontDialog1.ShowDialog()
+        If FontDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             My.Settings.defaultFont = FontDialog1.Font
             ' Shows text such as "Courier New 9.75pt".

@@ -12,10 +12,12 @@ Public Class DialogTests
     <Fact>
     Public Sub PreferencesLoadEachSettingAndDoneSavesAndAppliesThem()
         Settings.showDropDown = False
+        Settings.defaultFont = New Font(FontFamily.GenericSansSerif, 12)
         Dim editor As Form1 = StartEditor()
         Run(Sub() editor.FastColoredTextBox1.Text = "void loop() {" & vbLf & "}")
         Dim loaded As Boolean() = Nothing
         Dim fontText As String = Nothing
+        Dim cancelledFontText As String = Nothing
         Answers.Enqueue(Sub(f)
                             Dim p As preferences = f
                             loaded = {p.chkDocView.Checked, p.chkIntellisense.Checked, p.chkCodeFolding.Checked, p.chkCheckUpdates.Checked}
@@ -23,13 +25,20 @@ Public Class DialogTests
                             p.chkIntellisense.Checked = True
                             p.chkCodeFolding.Checked = False
                             p.Button1.PerformClick()
+                            cancelledFontText = p.txtFont.Text
+                            ' Lets the dialog answerer see the font dialog closed before it opens again.
+                            Thread.Sleep(200)
+                            Application.DoEvents()
+                            p.Button1.PerformClick()
                             fontText = p.txtFont.Text
                             p.Button2.PerformClick()
                         End Sub)
+        Answer(DialogResult.Cancel)
         Answer(DialogResult.OK)
         Answer(DialogResult.OK)
         Run(Sub() editor.tsPreferences.PerformClick())
         Assert.Equal({True, False, True, False}, loaded)
+        Assert.Equal(New Font(FontFamily.GenericSansSerif, 12).Name & " 12pt", cancelledFontText)
         Assert.Equal({"Settings saved. Please restart TorneRex IDE for all settings to apply."}, Said)
         Run(Sub()
                 Settings.Reload()
