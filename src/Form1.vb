@@ -534,6 +534,10 @@ Public Class Form1
     End Sub
 
     Private Sub client_DownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            showStatus("Failed to download firmware")
+            Exit Sub
+        End If
         restoreFirmware()
     End Sub
 
