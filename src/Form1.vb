@@ -103,7 +103,7 @@ Public Class Form1
             Exit Sub
         End If
         Try
-            FastColoredTextBox1.SaveToFile(selFilepath, System.Text.Encoding.ASCII)
+            FastColoredTextBox1.SaveToFile(selFilepath, New System.Text.UTF8Encoding(False))
             fileSaved = True
             showStatus("File " & selFilename & " saved")
             addFileIfUnique()
@@ -121,7 +121,7 @@ Public Class Form1
         If filepath <> "" Then
             Try
                 selFilepath = filepath
-                FastColoredTextBox1.SaveToFile(selFilepath, System.Text.Encoding.ASCII)
+                FastColoredTextBox1.SaveToFile(selFilepath, New System.Text.UTF8Encoding(False))
                 fileSaved = True
                 selFilename = System.IO.Path.GetFileName(selFilepath)
                 ToolStripStatusLabel1.Text = "File: " & selFilename
@@ -156,7 +156,7 @@ Public Class Form1
         End Try
         If FileIO.FileSystem.FileExists(startup.fileCommand) And startup.fileCommand <> "" Then
             Try
-                FastColoredTextBox1.OpenFile(startup.fileCommand, System.Text.Encoding.ASCII)
+                FastColoredTextBox1.OpenFile(startup.fileCommand, System.Text.Encoding.UTF8)
                 selFilepath = startup.fileCommand
                 selFilename = System.IO.Path.GetFileName(selFilepath)
                 fileSaved = True
@@ -170,7 +170,7 @@ Public Class Form1
             End Try
         ElseIf My.Settings.openFile <> "" Then
             Try
-                FastColoredTextBox1.OpenFile(My.Settings.openFile, System.Text.Encoding.ASCII)
+                FastColoredTextBox1.OpenFile(My.Settings.openFile, System.Text.Encoding.UTF8)
                 selFilepath = My.Settings.openFile
                 selFilename = System.IO.Path.GetFileName(selFilepath)
                 fileSaved = True
