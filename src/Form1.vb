@@ -515,7 +515,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub RestoreOriginalFirmwareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreOfficialFirmwareToolStripMenuItem.Click
+    Private Sub RestoreOfficialFirmwareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RestoreOfficialFirmwareToolStripMenuItem.Click
         If SerialPort1.IsOpen Then
             SerialPort1.Close()
         End If
