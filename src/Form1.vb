@@ -114,10 +114,10 @@ Public Class Form1
     End Sub
 
     Private Sub saveFileAs()
-        Dim saveFile As New SaveFileDialog
-        saveFile.Filter = "TorneRex File|*.gplm|All Files|*.*"
-        saveFile.ShowDialog()
-        Dim filepath As String = saveFile.FileName
+        Dim saveDialog As New SaveFileDialog
+        saveDialog.Filter = "TorneRex File|*.gplm|All Files|*.*"
+        saveDialog.ShowDialog()
+        Dim filepath As String = saveDialog.FileName
         If filepath <> "" Then
             Try
                 selFilepath = filepath
@@ -196,8 +196,8 @@ Public Class Form1
             End Try
         End If
         If My.Settings.checkForUpdates Then
-            Dim uploadTo As String = "http://vendor.example/firmware/gpide/version.txt"
-            WebBrowser1.Navigate(uploadTo)
+            Dim versionUrl As String = "http://vendor.example/firmware/gpide/version.txt"
+            WebBrowser1.Navigate(versionUrl)
         End If
         loadRecentFiles()
         loadExamples()
@@ -270,16 +270,16 @@ Public Class Form1
     End Sub
 
     Private Sub addFileIfUnique()
-        Dim isUnique As Boolean = False
+        Dim isListed As Boolean = False
         For Each currFile As String In My.Settings.recentFiles
             If currFile = selFilepath Then
-                isUnique = True
+                isListed = True
             End If
         Next
         If selFilepath.StartsWith(Application.StartupPath) Then
-            isUnique = True
+            isListed = True
         End If
-        If Not isUnique Then
+        If Not isListed Then
             My.Settings.recentFiles.Add(selFilepath)
             My.Settings.Save()
         End If
@@ -319,16 +319,16 @@ Public Class Form1
     Private Sub loadPorts()
         SerialPortToolStripMenuItem.DropDownItems.Clear()
         Dim loadedPort As Integer = 0
-        For Each foundFile As String In My.Computer.Ports.SerialPortNames
-            Dim filename As String = foundFile.Substring(foundFile.Length - 1)
-            If Not IsNumeric(filename) Then
-                filename = foundFile.Substring(0, foundFile.Length - 1)
+        For Each foundPort As String In My.Computer.Ports.SerialPortNames
+            Dim portName As String = foundPort.Substring(foundPort.Length - 1)
+            If Not IsNumeric(portName) Then
+                portName = foundPort.Substring(0, foundPort.Length - 1)
             Else
-                filename = foundFile
+                portName = foundPort
             End If
-            Dim menuItem As New ToolStripMenuItem(filename)
+            Dim menuItem As New ToolStripMenuItem(portName)
             SerialPortToolStripMenuItem.DropDownItems.Add(menuItem)
-            menuItem.Name = filename
+            menuItem.Name = portName
             AddHandler menuItem.Click, AddressOf cport_Click
             loadedPort = 1
         Next
@@ -464,10 +464,10 @@ Public Class Form1
     End Sub
 
     Private Sub tsOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsOpen.Click
-        Dim openFile As New OpenFileDialog
-        openFile.Filter = "TorneRex File|*.gplm|All Files|*.*"
-        openFile.ShowDialog()
-        Dim filepath As String = openFile.FileName
+        Dim openDialog As New OpenFileDialog
+        openDialog.Filter = "TorneRex File|*.gplm|All Files|*.*"
+        openDialog.ShowDialog()
+        Dim filepath As String = openDialog.FileName
         If filepath <> "" And FileIO.FileSystem.FileExists(filepath) Then
             Try
                 closeReason = 3
@@ -794,8 +794,8 @@ Public Class Form1
 
     Private Sub tsCheckUpdates_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsCheckUpdates.Click
         userCheckUpdate = True
-        Dim uploadTo As String = "http://vendor.example/firmware/gpide/version.txt"
-        WebBrowser1.Navigate(uploadTo)
+        Dim versionUrl As String = "http://vendor.example/firmware/gpide/version.txt"
+        WebBrowser1.Navigate(versionUrl)
     End Sub
 
     Private Sub tsFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsFind.Click
