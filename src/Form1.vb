@@ -15,17 +15,16 @@ Public Class Form1
     Private Sub updateStatusStrip()
         Dim line As String
         Dim col As String
-        Dim lne As Integer = FastColoredTextBox1.Selection.FromLine
-        line = lne + 1
+        line = FastColoredTextBox1.Selection.FromLine + 1
         col = FastColoredTextBox1.Selection.Start.iChar + 1
-        ToolStripStatusLabel3.Text = "Ln: " & line.ToString & "    " & "Col: " & col
+        ToolStripStatusLabel3.Text = "Ln: " & line & "    " & "Col: " & col
         ToolStripStatusLabel2.Text = "Lines: " & FastColoredTextBox1.LinesCount
     End Sub
 
     Private Sub Form1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop)
         If files.Length >= 1 Then
-            openFilename(files(0).ToString)
+            openFilename(files(0))
         End If
     End Sub
 
@@ -368,7 +367,7 @@ Public Class Form1
     Private Sub FastColoredTextBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles FastColoredTextBox1.DragDrop
         Dim files() As String = e.Data.GetData(DataFormats.FileDrop)
         If files.Length >= 1 Then
-            openFilename(files(0).ToString)
+            openFilename(files(0))
         End If
     End Sub
 
@@ -424,7 +423,6 @@ Public Class Form1
             e.ChangedRange.ClearFoldingMarkers()
             e.ChangedRange.SetFoldingMarkers("{", "}")
         End If
-        Dim r As Range = (TryCast(sender, FastColoredTextBox)).VisibleRange
         e.ChangedRange.ClearStyle(Comments)
         e.ChangedRange.SetStyle(Comments, "//.*$", RegexOptions.Multiline)
         e.ChangedRange.SetStyle(Comments, "(/\*.*?\*/)|(/\*.*)", RegexOptions.Singleline)
@@ -481,8 +479,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub openFilename(ByVal filename As String)
-        Dim filepath As String = filename
+    Private Sub openFilename(ByVal filepath As String)
         If filepath <> "" And FileIO.FileSystem.FileExists(filepath) Then
             Try
                 closeReason = 3

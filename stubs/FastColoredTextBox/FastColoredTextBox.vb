@@ -85,12 +85,6 @@ Namespace FastColoredTextBoxNS
             End Get
         End Property
 
-        Public ReadOnly Property VisibleRange As Range
-            Get
-                Return Range
-            End Get
-        End Property
-
         Public ReadOnly Property Selection As Range
             Get
                 Return New Range(Me, SelectionStart, SelectionStart + SelectionLength)
