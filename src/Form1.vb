@@ -208,7 +208,7 @@ Public Class Form1
 
         My.Computer.Registry.ClassesRoot.CreateSubKey(mainKey).SetValue("", fileDescription, RegistryValueKind.String)
 
-        My.Computer.Registry.ClassesRoot.CreateSubKey(mainKey & "\shell\open\command").SetValue("", Chr(34) & appPath & Chr(34) & " " & Chr(34) & "%l" & Chr(34) & " ", RegistryValueKind.String)
+        My.Computer.Registry.ClassesRoot.CreateSubKey(mainKey & "\shell\open\command").SetValue("", ControlChars.Quote & appPath & ControlChars.Quote & " " & ControlChars.Quote & "%l" & ControlChars.Quote & " ", RegistryValueKind.String)
 
         My.Computer.Registry.ClassesRoot.CreateSubKey(mainKey & "\DefaultIcon").SetValue("", iconPath, RegistryValueKind.ExpandString)
 
@@ -736,7 +736,7 @@ Public Class Form1
 
     Private Sub startCompile_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles startCompile.Tick
         startCompile.Stop()
-        psi = New ProcessStartInfo(Application.StartupPath & "/arduino/avr_compile.exe", "--board TorneRex:avr:gp8 --port " & Chr(34) & My.Settings.COMport.Replace(Chr(34), "") & Chr(34) & " --verbose --upload tornerex/tornerex.ino")
+        psi = New ProcessStartInfo(Application.StartupPath & "/arduino/avr_compile.exe", "--board TorneRex:avr:gp8 --port " & ControlChars.Quote & My.Settings.COMport.Replace(ControlChars.Quote, "") & ControlChars.Quote & " --verbose --upload tornerex/tornerex.ino")
         Dim oem As Encoding = Encoding.GetEncoding(CultureInfo.CurrentUICulture.TextInfo.OEMCodePage)
         With psi
             .UseShellExecute = False
