@@ -286,11 +286,7 @@ Public Class Form1
 
     Private Sub loadExamples()
         tsExamples.DropDownItems.Clear()
-        Dim filenames As New ArrayList
-        For Each foundFile As String In My.Computer.FileSystem.GetFiles(Application.StartupPath & "/examples/")
-            filenames.Add(foundFile)
-        Next
-        For Each item As Object In filenames
+        For Each item As String In My.Computer.FileSystem.GetFiles(Application.StartupPath & "/examples/")
             Dim filename As String = System.IO.Path.GetFileNameWithoutExtension(item)
             Dim menuItem As New ToolStripMenuItem(filename)
             tsExamples.DropDownItems.Add(menuItem)
