@@ -29,9 +29,9 @@ Partial Class preferences
         Me.chkDocView = New System.Windows.Forms.CheckBox()
         Me.chkIntellisense = New System.Windows.Forms.CheckBox()
         Me.chkCodeFolding = New System.Windows.Forms.CheckBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnSelectFont = New System.Windows.Forms.Button()
         Me.txtFont = New System.Windows.Forms.TextBox()
-        Me.Button2 = New System.Windows.Forms.Button()
+        Me.btnDone = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'FontDialog1
@@ -96,14 +96,14 @@ Partial Class preferences
         Me.chkCodeFolding.Text = "Enable Code Folding"
         Me.chkCodeFolding.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btnSelectFont
         '
-        Me.Button1.Location = New System.Drawing.Point(257, 14)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 9
-        Me.Button1.Text = "Select"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnSelectFont.Location = New System.Drawing.Point(257, 14)
+        Me.btnSelectFont.Name = "btnSelectFont"
+        Me.btnSelectFont.Size = New System.Drawing.Size(75, 23)
+        Me.btnSelectFont.TabIndex = 9
+        Me.btnSelectFont.Text = "Select"
+        Me.btnSelectFont.UseVisualStyleBackColor = True
         '
         'txtFont
         '
@@ -113,23 +113,23 @@ Partial Class preferences
         Me.txtFont.Size = New System.Drawing.Size(128, 20)
         Me.txtFont.TabIndex = 10
         '
-        'Button2
+        'btnDone
         '
-        Me.Button2.Location = New System.Drawing.Point(247, 216)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(85, 23)
-        Me.Button2.TabIndex = 11
-        Me.Button2.Text = "Done"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btnDone.Location = New System.Drawing.Point(247, 216)
+        Me.btnDone.Name = "btnDone"
+        Me.btnDone.Size = New System.Drawing.Size(85, 23)
+        Me.btnDone.TabIndex = 11
+        Me.btnDone.Text = "Done"
+        Me.btnDone.UseVisualStyleBackColor = True
         '
         'preferences
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(344, 251)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.btnDone)
         Me.Controls.Add(Me.txtFont)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnSelectFont)
         Me.Controls.Add(Me.chkCodeFolding)
         Me.Controls.Add(Me.chkIntellisense)
         Me.Controls.Add(Me.chkDocView)
@@ -154,7 +154,7 @@ Partial Class preferences
     Friend WithEvents chkDocView As System.Windows.Forms.CheckBox
     Friend WithEvents chkIntellisense As System.Windows.Forms.CheckBox
     Friend WithEvents chkCodeFolding As System.Windows.Forms.CheckBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnSelectFont As System.Windows.Forms.Button
     Friend WithEvents txtFont As System.Windows.Forms.TextBox
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btnDone As System.Windows.Forms.Button
 End Class

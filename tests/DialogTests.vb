@@ -24,14 +24,14 @@ Public Class DialogTests
                             p.chkDocView.Checked = False
                             p.chkIntellisense.Checked = True
                             p.chkCodeFolding.Checked = False
-                            p.Button1.PerformClick()
+                            p.btnSelectFont.PerformClick()
                             cancelledFontText = p.txtFont.Text
                             ' Lets the dialog answerer see the font dialog closed before it opens again.
                             Thread.Sleep(200)
                             Application.DoEvents()
-                            p.Button1.PerformClick()
+                            p.btnSelectFont.PerformClick()
                             fontText = p.txtFont.Text
-                            p.Button2.PerformClick()
+                            p.btnDone.PerformClick()
                         End Sub)
         Answer(DialogResult.Cancel)
         Answer(DialogResult.OK)
