@@ -72,10 +72,10 @@ Partial Class Form1
         Me.tsAboutTorneRex = New System.Windows.Forms.ToolStripMenuItem()
         Me.FastColoredTextBox1 = New FastColoredTextBoxNS.FastColoredTextBox()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
-        Me.ToolStripStatusLabel1 = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.ToolStripStatusLabel2 = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.ToolStripStatusLabel3 = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.ToolStripStatusLabel4 = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.tsFileLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.tsLinesLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.tsPositionLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.tsStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
         Me.tsProgressBar = New System.Windows.Forms.ToolStripProgressBar()
         Me.AutocompleteMenu1 = New AutocompleteMenuNS.AutocompleteMenu()
         Me.txtConsoleOut = New System.Windows.Forms.RichTextBox()
@@ -463,48 +463,48 @@ Partial Class Form1
         '
         'StatusStrip1
         '
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripStatusLabel1, Me.ToolStripStatusLabel2, Me.ToolStripStatusLabel3, Me.ToolStripStatusLabel4, Me.tsProgressBar})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsFileLabel, Me.tsLinesLabel, Me.tsPositionLabel, Me.tsStatusLabel, Me.tsProgressBar})
         Me.StatusStrip1.Location = New System.Drawing.Point(0, 537)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Size = New System.Drawing.Size(784, 24)
         Me.StatusStrip1.TabIndex = 2
         Me.StatusStrip1.Text = "StatusStrip1"
         '
-        'ToolStripStatusLabel1
+        'tsFileLabel
         '
-        Me.ToolStripStatusLabel1.AutoSize = False
-        Me.ToolStripStatusLabel1.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.Right
-        Me.ToolStripStatusLabel1.Name = "ToolStripStatusLabel1"
-        Me.ToolStripStatusLabel1.Size = New System.Drawing.Size(200, 19)
-        Me.ToolStripStatusLabel1.Text = "File: Untitled.gplm"
-        Me.ToolStripStatusLabel1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.tsFileLabel.AutoSize = False
+        Me.tsFileLabel.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.Right
+        Me.tsFileLabel.Name = "tsFileLabel"
+        Me.tsFileLabel.Size = New System.Drawing.Size(200, 19)
+        Me.tsFileLabel.Text = "File: Untitled.gplm"
+        Me.tsFileLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'ToolStripStatusLabel2
+        'tsLinesLabel
         '
-        Me.ToolStripStatusLabel2.AutoSize = False
-        Me.ToolStripStatusLabel2.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.Right
-        Me.ToolStripStatusLabel2.Margin = New System.Windows.Forms.Padding(5, 3, 0, 2)
-        Me.ToolStripStatusLabel2.Name = "ToolStripStatusLabel2"
-        Me.ToolStripStatusLabel2.Size = New System.Drawing.Size(100, 19)
-        Me.ToolStripStatusLabel2.Text = "Lines: 0"
-        Me.ToolStripStatusLabel2.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.tsLinesLabel.AutoSize = False
+        Me.tsLinesLabel.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.Right
+        Me.tsLinesLabel.Margin = New System.Windows.Forms.Padding(5, 3, 0, 2)
+        Me.tsLinesLabel.Name = "tsLinesLabel"
+        Me.tsLinesLabel.Size = New System.Drawing.Size(100, 19)
+        Me.tsLinesLabel.Text = "Lines: 0"
+        Me.tsLinesLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'ToolStripStatusLabel3
+        'tsPositionLabel
         '
-        Me.ToolStripStatusLabel3.AutoSize = False
-        Me.ToolStripStatusLabel3.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.Right
-        Me.ToolStripStatusLabel3.Margin = New System.Windows.Forms.Padding(5, 3, 0, 2)
-        Me.ToolStripStatusLabel3.Name = "ToolStripStatusLabel3"
-        Me.ToolStripStatusLabel3.Size = New System.Drawing.Size(120, 19)
-        Me.ToolStripStatusLabel3.Text = "Ln: 1    Col: 1"
-        Me.ToolStripStatusLabel3.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.tsPositionLabel.AutoSize = False
+        Me.tsPositionLabel.BorderSides = System.Windows.Forms.ToolStripStatusLabelBorderSides.Right
+        Me.tsPositionLabel.Margin = New System.Windows.Forms.Padding(5, 3, 0, 2)
+        Me.tsPositionLabel.Name = "tsPositionLabel"
+        Me.tsPositionLabel.Size = New System.Drawing.Size(120, 19)
+        Me.tsPositionLabel.Text = "Ln: 1    Col: 1"
+        Me.tsPositionLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'ToolStripStatusLabel4
+        'tsStatusLabel
         '
-        Me.ToolStripStatusLabel4.Margin = New System.Windows.Forms.Padding(5, 3, 5, 2)
-        Me.ToolStripStatusLabel4.Name = "ToolStripStatusLabel4"
-        Me.ToolStripStatusLabel4.Size = New System.Drawing.Size(77, 19)
-        Me.ToolStripStatusLabel4.Text = "Status: Ready"
+        Me.tsStatusLabel.Margin = New System.Windows.Forms.Padding(5, 3, 5, 2)
+        Me.tsStatusLabel.Name = "tsStatusLabel"
+        Me.tsStatusLabel.Size = New System.Drawing.Size(77, 19)
+        Me.tsStatusLabel.Text = "Status: Ready"
         '
         'tsProgressBar
         '
@@ -775,9 +775,9 @@ Partial Class Form1
     Friend WithEvents tsSaveAs As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FastColoredTextBox1 As FastColoredTextBoxNS.FastColoredTextBox
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsFileLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsLinesLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsPositionLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents tsPrint As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsPreferences As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsExit As System.Windows.Forms.ToolStripMenuItem
@@ -806,7 +806,7 @@ Partial Class Form1
     Friend WithEvents tsGetTorneRex As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsWordWrap As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripStatusLabel4 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsStatusLabel As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents AutocompleteMenu1 As AutocompleteMenuNS.AutocompleteMenu
     Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort
     Friend WithEvents statReset As System.Windows.Forms.Timer

@@ -17,8 +17,8 @@ Public Class Form1
         Dim col As String
         line = FastColoredTextBox1.Selection.FromLine + 1
         col = FastColoredTextBox1.Selection.Start.iChar + 1
-        ToolStripStatusLabel3.Text = "Ln: " & line & "    " & "Col: " & col
-        ToolStripStatusLabel2.Text = "Lines: " & FastColoredTextBox1.LinesCount
+        tsPositionLabel.Text = "Ln: " & line & "    " & "Col: " & col
+        tsLinesLabel.Text = "Lines: " & FastColoredTextBox1.LinesCount
     End Sub
 
     Private Sub Form1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
@@ -123,7 +123,7 @@ Public Class Form1
                 FastColoredTextBox1.SaveToFile(selFilepath, New System.Text.UTF8Encoding(False))
                 fileSaved = True
                 selFilename = System.IO.Path.GetFileName(selFilepath)
-                ToolStripStatusLabel1.Text = "File: " & selFilename
+                tsFileLabel.Text = "File: " & selFilename
                 showStatus("File " & selFilename & " saved")
                 addFileIfUnique()
             Catch
@@ -159,7 +159,7 @@ Public Class Form1
                 selFilepath = startup.fileCommand
                 selFilename = System.IO.Path.GetFileName(selFilepath)
                 fileSaved = True
-                ToolStripStatusLabel1.Text = "File: " & selFilename
+                tsFileLabel.Text = "File: " & selFilename
                 showStatus("File " & selFilename & " opened")
                 startup.fileCommand = ""
                 addFileIfUnique()
@@ -175,7 +175,7 @@ Public Class Form1
                 fileSaved = True
                 My.Settings.openFile = ""
                 My.Settings.Save()
-                ToolStripStatusLabel1.Text = "File: " & selFilename
+                tsFileLabel.Text = "File: " & selFilename
                 showStatus("File " & selFilename & " opened")
                 addFileIfUnique()
             Catch
@@ -215,7 +215,7 @@ Public Class Form1
     End Sub
 
     Private Sub showStatus(ByVal msg As String)
-        ToolStripStatusLabel4.Text = "Status: " & msg
+        tsStatusLabel.Text = "Status: " & msg
         txtConsoleOut.Text = txtConsoleOut.Text & "Status: " & msg & vbNewLine
         statReset.Start()
     End Sub
@@ -572,7 +572,7 @@ Public Class Form1
         Dim progress As Integer = 0
         If verbose.Contains("avr-g++ -c -g -Os -w") Then
             progress = 20
-            ToolStripStatusLabel4.Text = "Status: Compiling..."
+            tsStatusLabel.Text = "Status: Compiling..."
         End If
         If verbose.Contains("avr-ar rcs") Then
             progress = 50
@@ -582,17 +582,17 @@ Public Class Form1
         End If
         If verbose.Contains("program storage space") Then
             progress = 90
-            ToolStripStatusLabel4.Text = "Status: Uploading..."
+            tsStatusLabel.Text = "Status: Uploading..."
         End If
         If verbose.Contains("avrdude done") Then
             progress = 100
-            ToolStripStatusLabel4.Text = "Status: Ready"
+            tsStatusLabel.Text = "Status: Ready"
             tsProgressBar.Visible = False
             clearCache()
         End If
         If verbose.Contains("error") Or verbose.Contains("programmer is not responding") Then
             progress = 0
-            ToolStripStatusLabel4.Text = "Status: Something's wrong..."
+            tsStatusLabel.Text = "Status: Something's wrong..."
             tsProgressBar.Visible = False
             clearCache()
         End If

@@ -27,8 +27,8 @@ Public Class EditorTests
         WaitFor(Function() editor.FastColoredTextBox1.Text.EndsWith("1()"))
         Run(Sub()
                 Dim box As RichTextBox = editor.FastColoredTextBox1
-                Assert.Equal("Ln: 3    Col: 7", editor.ToolStripStatusLabel3.Text)
-                Assert.Equal("Lines: 3", editor.ToolStripStatusLabel2.Text)
+                Assert.Equal("Ln: 3    Col: 7", editor.tsPositionLabel.Text)
+                Assert.Equal("Lines: 3", editor.tsLinesLabel.Text)
                 Assert.Equal(Color.Green.ToArgb(), ColorAt(box, 8).ToArgb())
                 Assert.Equal(Color.DarkOrange.ToArgb(), ColorAt(box, 17).ToArgb())
                 Assert.True(box.SelectionFont.Bold)

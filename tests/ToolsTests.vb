@@ -31,7 +31,7 @@ Public Class ToolsTests
         Dim ports As ToolStripItemCollection = ChoosePort(editor)
         Assert.Equal(IO.Ports.SerialPort.GetPortNames().OrderBy(Function(p) p), ports.Cast(Of ToolStripItem)().Select(Function(i) i.Text).OrderBy(Function(p) p))
         Run(Sub()
-                Assert.Equal("Status: /dev/ttyUSB0 failed to connect", editor.ToolStripStatusLabel4.Text)
+                Assert.Equal("Status: /dev/ttyUSB0 failed to connect", editor.tsStatusLabel.Text)
                 Assert.Equal("/dev/ttyUSB0", Settings.COMport)
             End Sub)
     End Sub
@@ -45,7 +45,7 @@ Public Class ToolsTests
         Run(Sub()
                 Settings.COMport = "/dev/ttyUSB9"
                 editor.tbtnSerialMonitor.PerformClick()
-                Assert.Equal("Status: /dev/ttyUSB9 failed to connect", editor.ToolStripStatusLabel4.Text)
+                Assert.Equal("Status: /dev/ttyUSB9 failed to connect", editor.tsStatusLabel.Text)
                 Assert.False(editor.serialMonitor.Enabled)
             End Sub)
     End Sub
@@ -57,7 +57,7 @@ Public Class ToolsTests
         ' Started from another folder, as an opened .gplm file may start it.
         Environment.CurrentDirectory = Path.GetTempPath()
         Run(Sub() editor.UploadToTorneRexToolStripMenuItem.PerformClick())
-        WaitFor(Function() editor.ToolStripStatusLabel4.Text = "Status: Ready", 120)
+        WaitFor(Function() editor.tsStatusLabel.Text = "Status: Ready", 120)
         Environment.CurrentDirectory = Application.StartupPath
         Run(Sub()
                 Assert.Equal(100, editor.tsProgressBar.Value)
@@ -80,7 +80,7 @@ Public Class ToolsTests
                 editor.FastColoredTextBox1.Text = "void setup() { nothing }" & vbLf & "void loop() {}"
                 editor.tbtnUpload.PerformClick()
             End Sub)
-        WaitFor(Function() editor.ToolStripStatusLabel4.Text = "Status: Something's wrong...", 120)
+        WaitFor(Function() editor.tsStatusLabel.Text = "Status: Something's wrong...", 120)
         Assert.Equal("", File.ReadAllText(received))
     End Sub
 
@@ -94,7 +94,7 @@ Public Class ToolsTests
             Dim editor As Form1 = StartEditor()
             ChoosePort(editor)
             Run(Sub() editor.RestoreOfficialFirmwareToolStripMenuItem.PerformClick())
-            WaitFor(Function() editor.ToolStripStatusLabel4.Text = "Status: Ready", 120)
+            WaitFor(Function() editor.tsStatusLabel.Text = "Status: Ready", 120)
             Assert.Contains("Serial.println(""Hello, I am TorneRex!"");", Read(Function() editor.RichTextBox1.Text))
             WaitFor(Function() File.ReadAllText(received).EndsWith(":00000001FF" & vbCrLf))
         Finally
