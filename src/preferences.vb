@@ -1,5 +1,5 @@
 Public Class preferences
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFont.Click
+    Private Sub btnSelectFont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectFont.Click
         If FontDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             My.Settings.defaultFont = FontDialog1.Font
@@ -21,7 +21,7 @@ Public Class preferences
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDone.Click
+    Private Sub btnDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDone.Click
         ' Settings are saved before they are applied, so a failure in the block below still leaves
         ' them stored.
         My.Settings.Save()
